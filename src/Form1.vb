@@ -44,11 +44,11 @@ Friend Class Form1
 	End Sub
 
     ''' <summary>
-    ''' Links are appended without clearing the list, so each click adds the current page's
-    ''' addresses again, duplicates included.
+    ''' Lists the current page's link addresses, replacing what the list held before.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim l As Object
+        ListBox1.Items.Clear()
         ' l is late-bound, so GetAttribute is resolved at run time on each link element.
         For Each l In wWeb.Document.Links
             ListBox1.Items.Add(l.GetAttribute("href"))

@@ -49,6 +49,7 @@ Friend Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim l As Object
         ListBox1.Items.Clear()
+        If wWeb.Document Is Nothing Then Exit Sub
         ' l is late-bound, so GetAttribute is resolved at run time on each link element.
         For Each l In wWeb.Document.Links
             ListBox1.Items.Add(l.GetAttribute("href"))

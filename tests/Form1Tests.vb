@@ -126,6 +126,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Button1ListsOnlyTheCurrentPage()
+        Assert.Empty(Listed())
         Visit("a.html")
         Listed()
         Visit("b.html")

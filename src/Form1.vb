@@ -15,10 +15,7 @@ Friend Class Form1
     End Sub
 
 	Private Sub cboURL_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles cboURL.KeyDown
-		Dim KeyCode As Short = eventArgs.KeyCode
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
-
-		If KeyCode = System.Windows.Forms.Keys.Enter Then
+		If eventArgs.KeyCode = System.Windows.Forms.Keys.Enter Then
 			wWeb.Navigate(cboURL.Text)
 		End If
 	End Sub
